@@ -4,4 +4,4 @@ set -euo pipefail
 cd "$(dirname "$0")"
 dotnet build HVTools.slnx -c Release
 runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
-xvfb-run -a mono "$runner" tests/*/bin/Release/net48/*.Tests.dll -noshadow
+xvfb-run -a mono "$runner" $(for t in tests/*/; do t=${t%/}; echo "$t/bin/Release/net48/${t#tests/}.dll"; done) -noshadow
