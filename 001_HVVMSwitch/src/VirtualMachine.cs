@@ -38,16 +38,44 @@ namespace HVVMSwitch
             get { return statusValue; }
         }
 
+        // Readings of the machine's summary information and computer system, read with its state.
+        public ushort Heartbeat { get; private set; }
+        public ushort ProcessorLoad { get; private set; }
+        public ushort[] ProcessorLoadHistory { get; private set; }
+        public ushort NumberOfProcessors { get; private set; }
+        public ulong MemoryUsage { get; private set; }
+        public int MemoryAvailable { get; private set; }
+        public bool DynamicMemoryEnabled { get; private set; }
+        public string GuestOperatingSystem { get; private set; }
+        public string IntegrationServicesVersion { get; private set; }
+        public string FullyQualifiedDomainName { get; private set; }
+        public string[] IPv4Addresses { get; private set; }
+        public string[] IPv6Addresses { get; private set; }
+        public DateTime InstallDate { get; private set; }
+        public ulong OnTimeInMilliseconds { get; private set; }
+        public uint ProcessID { get; private set; }
+        public ushort NumberOfNumaNodes { get; private set; }
+
         public bool TurnOn()
         {
-            ChangeState(true);
+            ChangeState(Statuses.Enabled);
 
             return false;
         }
 
         public void TurnOff()
         {
-            ChangeState(false);
+            ChangeState(Statuses.Disabled);
+        }
+
+        public void Pause()
+        {
+            ChangeState(Statuses.Paused);
+        }
+
+        public void Suspend()
+        {
+            ChangeState(Statuses.Suspended);
         }
 
         private static string EscapeWql(string value)
@@ -57,7 +85,7 @@ namespace HVVMSwitch
             return value.Replace("\\", "\\\\").Replace("'", "\\'");
         }
 
-        private void ChangeState(bool enable)
+        private void ChangeState(Statuses state)
         {
             ConnectionOptions connection = new ConnectionOptions();
             connection.Username = Server.User;
@@ -73,10 +101,7 @@ namespace HVVMSwitch
                 using (ManagementObject virtualMachine = (virtualMachines as System.Collections.IEnumerable).Cast<ManagementObject>().ElementAtOrDefault(0))
                 using (ManagementBaseObject inParameters = virtualMachine.GetMethodParameters("RequestStateChange"))
                 {
-                    if (enable)
-                        inParameters["RequestedState"] = 2;
-                    else
-                        inParameters["RequestedState"] = 3;
+                    inParameters["RequestedState"] = (ushort)state;
 
                     virtualMachine.InvokeMethod("RequestStateChange", inParameters, null);
                 }
@@ -116,7 +141,7 @@ namespace HVVMSwitch
             ManagementScope scope = new ManagementScope("\\\\" + Server.HostName + "\\root\\virtualization", connection);
             scope.Connect();
 
-            ObjectQuery vmQuery = new ObjectQuery("SELECT ElementName, EnabledState FROM Msvm_ComputerSystem WHERE Name = '" + EscapeWql(systemNameValue) + "'");
+            ObjectQuery vmQuery = new ObjectQuery("SELECT ElementName, EnabledState, InstallDate, OnTimeInMilliseconds, ProcessID, NumberOfNumaNodes FROM Msvm_ComputerSystem WHERE Name = '" + EscapeWql(systemNameValue) + "'");
             using (ManagementObjectSearcher searcher = new ManagementObjectSearcher(scope, vmQuery))
             {
                 using (ManagementObjectCollection virtualMachines = searcher.Get())
@@ -124,8 +149,38 @@ namespace HVVMSwitch
                 {
                     nameValue = vm["ElementName"].ToString();
                     statusValue = (Statuses)vm["EnabledState"];
+                    InstallDate = vm["InstallDate"] == null ? DateTime.MinValue : ManagementDateTimeConverter.ToDateTime((string)vm["InstallDate"]);
+                    OnTimeInMilliseconds = Get<ulong>(vm, "OnTimeInMilliseconds");
+                    ProcessID = Get<uint>(vm, "ProcessID");
+                    NumberOfNumaNodes = Get<ushort>(vm, "NumberOfNumaNodes");
                 }
             }
+
+            ObjectQuery summaryQuery = new ObjectQuery("SELECT * FROM Msvm_SummaryInformation WHERE Name = '" + EscapeWql(systemNameValue) + "'");
+            using (ManagementObjectSearcher searcher = new ManagementObjectSearcher(scope, summaryQuery))
+            using (ManagementObjectCollection summaries = searcher.Get())
+            foreach (ManagementBaseObject summary in summaries)
+            {
+                Heartbeat = Get<ushort>(summary, "Heartbeat");
+                ProcessorLoad = Get<ushort>(summary, "ProcessorLoad");
+                ProcessorLoadHistory = Get<ushort[]>(summary, "ProcessorLoadHistory");
+                NumberOfProcessors = Get<ushort>(summary, "NumberOfProcessors");
+                MemoryUsage = Get<ulong>(summary, "MemoryUsage");
+                MemoryAvailable = Get<int>(summary, "MemoryAvailable");
+                DynamicMemoryEnabled = Get<bool>(summary, "DynamicMemoryEnabled");
+                GuestOperatingSystem = Get<string>(summary, "GuestOperatingSystem");
+                IntegrationServicesVersion = Get<string>(summary, "IntegrationServicesVersion");
+                FullyQualifiedDomainName = Get<string>(summary, "FullyQualifiedDomainName");
+                IPv4Addresses = Get<string[]>(summary, "NetworkAddressIPv4");
+                IPv6Addresses = Get<string[]>(summary, "NetworkAddressIPv6");
+            }
+        }
+
+        // A reading the host leaves unset (null) gives the type's default.
+        private static T Get<T>(ManagementBaseObject obj, string property)
+        {
+            object value = obj[property];
+            return value == null ? default(T) : (T)value;
         }
 
         #region nested types

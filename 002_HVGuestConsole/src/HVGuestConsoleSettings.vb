@@ -184,12 +184,15 @@ Public Class HVGuestConsoleSettings
     End Property
 
     ''' <summary>
-    ''' OwnerSID is set to the SID of the user running the process before serializing, so the
-    ''' saved file always carries the writer's SID.
+    ''' On Windows, OwnerSID is set to the SID of the user running the process before serializing,
+    ''' so the saved file carries the writer's SID; Mono has no SIDs and saves without one.
     ''' </summary>
     Public Sub Save()
         ' save OwnerSID
-        ownerSIDValue = Security.Principal.WindowsIdentity.GetCurrent.User.Value
+        Try
+            ownerSIDValue = Security.Principal.WindowsIdentity.GetCurrent.User.Value
+        Catch ex As NotImplementedException
+        End Try
 
         ' save settings
         XmlSerialize(FilePath, Me, True)
@@ -214,18 +217,3 @@ Public Class HVGuestConsoleSettings
     End Sub
 
 End Class
-
-<Global.Microsoft.VisualBasic.HideModuleName()> _
-Public Module HVGuestConsoleSettingsDefaultProperty
-
-    ''' <summary>
-    ''' Reads Default on every access, so after Clear it returns the new instance.
-    ''' HideModuleName lets callers use this property without the module name.
-    ''' </summary>
-    Public ReadOnly Property HVGuestConsoleConfiguration() As HVGuestConsoleSettings
-        Get
-            Return HVGuestConsoleSettings.Default
-        End Get
-    End Property
-
-End Module

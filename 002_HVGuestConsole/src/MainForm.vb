@@ -36,6 +36,254 @@ Partial Public Class MainForm
         InitializeComponent()
     End Sub
 
+#Region "Form, settings, about"
+
+    Private Sub MainForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Me.Text = String.Format(Me.Text, Application.ProductName, My.Application.Info.Version)
+        HVGuestConsoleConfiguration.Load()
+        Me.ApplyUpdateInterval()
+        Me.RefreshData()
+    End Sub
+
+    ''' <summary>
+    ''' The timer refreshes every UpdateInterval ms; 0 turns it off.
+    ''' </summary>
+    Private Sub ApplyUpdateInterval()
+        Me.tmrMain.Enabled = HVGuestConsoleConfiguration.UpdateInterval > 0
+        If Me.tmrMain.Enabled Then Me.tmrMain.Interval = CInt(HVGuestConsoleConfiguration.UpdateInterval)
+    End Sub
+
+    Private Sub MainForm_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        Me.bkwRefreshUI.CancelAsync()
+    End Sub
+
+    ''' <summary>
+    ''' Behind the admin password where one is set. OK saves the settings; Cancel brings back the saved ones.
+    ''' </summary>
+    Private Sub btnSettings_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSettings.Click, mniToolsSettings.Click
+        If Not String.IsNullOrEmpty(HVGuestConsoleConfiguration.PasswordAdministrator) Then
+            Using passwordForm As New PasswordForm()
+                If passwordForm.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Return
+            End Using
+        End If
+        Using settingsForm As New SettingsForm()
+            settingsForm.prgMain.SelectedObject = HVGuestConsoleConfiguration
+            If settingsForm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                HVGuestConsoleConfiguration.Save()
+            Else
+                HVGuestConsoleConfiguration.Clear()
+                HVGuestConsoleConfiguration.Load()
+            End If
+        End Using
+        Me.ApplyUpdateInterval()
+        Me.RefreshData()
+    End Sub
+
+    Private Sub mniHelpAbout_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mniHelpAbout.Click
+        MessageBox.Show(Me, String.Format("{0} {1}{2}{2}{3}", Application.ProductName, My.Application.Info.Version, vbNewLine, My.Resources.Ms_PL), "About", MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+    Private Sub mniFileExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mniFileExit.Click
+        Me.Close()
+    End Sub
+
+#End Region
+
+#Region "Refresh"
+
+    Private Sub btnRefresh_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRefresh.Click, mniViewRefresh.Click, tmrMain.Tick
+        Me.RefreshData()
+    End Sub
+
+    ''' <summary>
+    ''' Reads the enabled servers again in the background, unless a refresh is running.
+    ''' </summary>
+    Private Sub RefreshData()
+        If Me.isInRefreshingData Then Return
+        Me.isInRefreshingData = True
+        Me.UpdateStatuLabel("Refreshing...")
+        Me.bkwRefreshUI.RunWorkerAsync(HVGuestConsoleConfiguration.HVServers.Where(Function(server) server.Enabled).ToList())
+    End Sub
+
+    ''' <summary>
+    ''' On a worker thread: each server's host and its enabled machines. A server that fails is left
+    ''' out and its error kept; the others are still read.
+    ''' </summary>
+    Private Sub bkwRefreshUI_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles bkwRefreshUI.DoWork
+        Dim hvs As New List(Of HyperVServer)
+        Dim vms As New List(Of VirtualMachine)
+        Dim exception As Exception = Nothing
+        For Each server As HVServerSettings In DirectCast(e.Argument, List(Of HVServerSettings))
+            If Me.bkwRefreshUI.CancellationPending Then Exit For
+            Me.Invoke(Me.updateStatuLabelDelegate, "Reading " & server.Hostname & "...")
+            Try
+                Dim hv As New HyperVServer(server.Hostname, server.Username, server.Password)
+                hv.Refresh()
+                Dim machines As List(Of VirtualMachine) = If(New HVServer(server.Hostname, server.Username, server.Password).VirtualMachines, New List(Of VirtualMachine))
+                For Each machine As VirtualMachineSettings In server.VirtualMachines.Where(Function(m) m.Enabled)
+                    vms.AddRange(machines.Where(Function(vm) String.Equals(vm.Name, machine.Name, StringComparison.OrdinalIgnoreCase)))
+                Next
+                hvs.Add(hv)
+            Catch ex As Exception
+                exception = ex
+            End Try
+        Next
+        Dim result() As Object = {hvs, vms, exception}
+        If Me.bkwRefreshUI.CancellationPending Then
+            e.Cancel = True
+            Me.refreshCancelledResult = result
+        Else
+            e.Result = result
+        End If
+    End Sub
+
+    Private Sub bkwRefreshUI_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles bkwRefreshUI.RunWorkerCompleted
+        Dim result() As Object = If(e.Error IsNot Nothing, New Object() {Me.HVs, Me.VMs, e.Error}, If(e.Cancelled, Me.refreshCancelledResult, DirectCast(e.Result, Object())))
+        Me.HVs = DirectCast(result(0), List(Of HyperVServer))
+        Me.VMs = DirectCast(result(1), List(Of VirtualMachine))
+        Me.lastException = DirectCast(result(2), Exception)
+        Me.isInRefreshingData = False
+        If Not Me.IsDisposed Then Me.Invoke(Me.updateUIDelegate)
+    End Sub
+
+    Private Sub UpdateStatuLabel(ByVal description As String)
+        Me.lblStatus.Text = description
+    End Sub
+
+    ''' <summary>
+    ''' Lists the machines read by the last refresh, keeping the selection.
+    ''' </summary>
+    Private Sub UpdateUI()
+        Dim selected As String = If(Me.lsvMain.SelectedItems.Count = 1, Me.lsvMain.SelectedItems(0).Name, Nothing)
+        Me.lsvMain.BeginUpdate()
+        Me.lsvMain.Items.Clear()
+        For Each vm As VirtualMachine In Me.VMs
+            Dim item As ListViewItem = Me.lsvMain.Items.Add(vm.Server.HostName & "\" & vm.Name, vm.Name, StateImageIndex(vm.Status))
+            item.Tag = vm
+            item.ToolTipText = vm.Server.HostName
+            item.SubItems.AddRange(New String() {vm.Status.ToString(), HeartbeatText(vm.Heartbeat), vm.ProcessorLoad & "%", vm.NumberOfProcessors.ToString(), _
+                                                 FormatBytesSize(vm.MemoryUsage * 1024.0 * 1024.0), vm.MemoryAvailable & "%", If(vm.DynamicMemoryEnabled, "Yes", "No")})
+            item.Selected = item.Name = selected OrElse (Me.firstRefresh AndAlso Me.lsvMain.Items.Count = 1)
+        Next
+        Me.firstRefresh = False
+        Me.lsvMain.EndUpdate()
+        Me.lblError.Visible = Me.lastException IsNot Nothing
+        Me.lblError.ToolTipText = If(Me.lastException Is Nothing, String.Empty, Me.lastException.Message)
+        Me.UpdateStatuLabel("Last refresh: " & Now.ToString())
+        Me.UpdateSelection()
+    End Sub
+
+    ''' <summary>
+    ''' The LED of imlListMain for a state: off, green running, yellow paused, red unknown, azure saved, orange changing.
+    ''' </summary>
+    Friend Shared Function StateImageIndex(ByVal state As VirtualMachine.Statuses) As Integer
+        Select Case state
+            Case VirtualMachine.Statuses.Disabled : Return 0
+            Case VirtualMachine.Statuses.Enabled : Return 1
+            Case VirtualMachine.Statuses.Paused : Return 2
+            Case VirtualMachine.Statuses.Unknown : Return 3
+            Case VirtualMachine.Statuses.Suspended : Return 4
+            Case Else : Return 5
+        End Select
+    End Function
+
+    Private Shared Function HeartbeatText(ByVal heartbeat As UShort) As String
+        Select Case heartbeat
+            Case 0 : Return String.Empty
+            Case 2 : Return "OK"
+            Case 12 : Return "No contact"
+            Case 13 : Return "Lost communication"
+            Case Else : Return "Error"
+        End Select
+    End Function
+
+#End Region
+
+#Region "Selection and actions"
+
+    Private Sub lsvMain_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lsvMain.SelectedIndexChanged
+        Me.UpdateSelection()
+    End Sub
+
+    Private Function SelectedVM() As VirtualMachine
+        Return If(Me.lsvMain.SelectedItems.Count = 1, DirectCast(Me.lsvMain.SelectedItems(0).Tag, VirtualMachine), Nothing)
+    End Function
+
+    Private Shared Function SettingsOf(ByVal vm As VirtualMachine) As VirtualMachineSettings
+        If vm Is Nothing Then Return Nothing
+        Return HVGuestConsoleConfiguration.HVServers.Where(Function(server) String.Equals(server.Hostname, vm.Server.HostName, StringComparison.OrdinalIgnoreCase)) _
+            .SelectMany(Function(server) server.VirtualMachines).FirstOrDefault(Function(machine) String.Equals(machine.Name, vm.Name, StringComparison.OrdinalIgnoreCase))
+    End Function
+
+    ''' <summary>
+    ''' Shows the selected machine's host, and enables each action its settings and its state allow.
+    ''' </summary>
+    Private Sub UpdateSelection()
+        Dim vm As VirtualMachine = Me.SelectedVM()
+        Dim hv As HyperVServer = If(vm Is Nothing, Nothing, Me.HVs.Find(Function(h) String.Equals(h.Hostname, vm.Server.HostName, StringComparison.OrdinalIgnoreCase)))
+        Dim host() As String = If(hv Is Nothing, New String(5) {}, New String() {hv.CPUs.ToString(), FormatBytesSize(hv.Memory), hv.DNSName, hv.OperatingSystem, hv.InstallDate.ToString(), hv.LastBootUpTime.ToString()})
+        Me.lblHVCPUsValue.Text = host(0)
+        Me.lblHVMemoryValue.Text = host(1)
+        Me.lblHVDNSNameValue.Text = host(2)
+        Me.lblHVOSValue.Text = host(3)
+        Me.lblHVInstallDateValue.Text = host(4)
+        Me.lblHVLastBootUpTimeValue.Text = host(5)
+
+        Dim settings As VirtualMachineSettings = SettingsOf(vm)
+        Dim state As VirtualMachine.Statuses = If(vm Is Nothing, VirtualMachine.Statuses.Unknown, vm.Status)
+        Dim running As Boolean = state = VirtualMachine.Statuses.Enabled
+        Dim paused As Boolean = state = VirtualMachine.Statuses.Paused
+        Dim allowed As Boolean = settings IsNot Nothing
+        EnableAction(allowed AndAlso settings.StartEnabled AndAlso (state = VirtualMachine.Statuses.Disabled OrElse paused OrElse state = VirtualMachine.Statuses.Suspended), Me.btnStart, Me.mniActionsStart, Me.cmiListViewStart)
+        EnableAction(allowed AndAlso settings.PauseEnabled AndAlso running, Me.btnPause, Me.mniActionsPause, Me.cmiListViewPause)
+        EnableAction(allowed AndAlso settings.SuspendEnabled AndAlso (running OrElse paused), Me.btnSuspend, Me.mniActionsSuspend, Me.cmiListViewSuspend)
+        EnableAction(allowed AndAlso settings.ShutdownEnabled AndAlso running, Me.btnShutdown, Me.mniActionsShutdown, Me.cmiListViewShutdown)
+        EnableAction(allowed AndAlso settings.StopEnabled AndAlso (running OrElse paused), Me.btnStop, Me.mniActionsStop, Me.cmiListViewStop)
+    End Sub
+
+    Private Shared Sub EnableAction(ByVal enabled As Boolean, ByVal ParamArray items() As ToolStripItem)
+        For Each item As ToolStripItem In items
+            item.Enabled = enabled
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action on the selected machine, then refreshes; a failure shows in the error label.
+    ''' </summary>
+    Private Sub RunAction(ByVal action As Action(Of VirtualMachine))
+        Try
+            action(Me.SelectedVM())
+        Catch ex As Exception
+            Me.lastException = ex
+            Me.lblError.ToolTipText = ex.Message
+            Me.lblError.Visible = True
+            Return
+        End Try
+        Me.RefreshData()
+    End Sub
+
+    Private Sub btnStart_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnStart.Click, mniActionsStart.Click, cmiListViewStart.Click
+        Me.RunAction(Sub(vm) vm.TurnOn())
+    End Sub
+
+    Private Sub btnSuspend_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSuspend.Click, mniActionsSuspend.Click, cmiListViewSuspend.Click
+        Me.RunAction(Sub(vm) vm.Suspend())
+    End Sub
+
+    Private Sub btnPause_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPause.Click, mniActionsPause.Click, cmiListViewPause.Click
+        Me.RunAction(Sub(vm) vm.Pause())
+    End Sub
+
+    Private Sub btnShutdown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnShutdown.Click, mniActionsShutdown.Click, cmiListViewShutdown.Click
+        Me.RunAction(Sub(vm) vm.Shutdown(False))
+    End Sub
+
+    Private Sub btnStop_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnStop.Click, mniActionsStop.Click, cmiListViewStop.Click
+        Me.RunAction(Sub(vm) vm.TurnOff())
+    End Sub
+
+#End Region
+
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

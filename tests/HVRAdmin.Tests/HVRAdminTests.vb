@@ -1,3 +1,5 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' The remote admin against the stand-in host, with the sample settings of stubs/ beside the program.
 ''' </summary>

@@ -32,6 +32,16 @@ namespace HVVMSwitch.Tests
         }
 
         [Fact]
+        public void PauseAndSuspendReachTheHost()
+        {
+            Machine("WebServer").Pause();
+            Assert.Equal(VirtualMachine.Statuses.Paused, Machine("WebServer").Status);
+
+            Machine("WebServer").Suspend();
+            Assert.Equal(VirtualMachine.Statuses.Suspended, Machine("WebServer").Status);
+        }
+
+        [Fact]
         public void ShutdownTurnsTheMachineOffWithTheForceFlag()
         {
             Machine("WebServer").Shutdown(true);
