@@ -199,6 +199,179 @@ Partial Public Class MainForm
 
 #End Region
 
+#Region "Details"
+
+    ''' <summary>
+    ''' Fills the detail tabs with the selected machine's readings, or clears them when none is selected.
+    ''' </summary>
+    Private Sub UpdateDetails(ByVal vm As VirtualMachine)
+        Dim info() As String = If(vm Is Nothing, New String(6) {}, New String() {vm.GuestOperatingSystem, vm.IntegrationServicesVersion, vm.InstallDate.ToString(), _
+            TimeSpan.FromMilliseconds(vm.OnTimeInMilliseconds).ToString(), vm.SystemName, vm.NumberOfNumaNodes.ToString(), vm.ProcessID.ToString()})
+        Me.lblOSValue.Text = info(0)
+        Me.lblIntegrationServicesVersionValue.Text = info(1)
+        Me.lblInstallDateValue.Text = info(2)
+        Me.lblOnTimeValue.Text = info(3)
+        Me.lblSystemNameValue.Text = info(4)
+        Me.lblNUMANodesAssignedValue.Text = info(5)
+        Me.lblProcessIDValue.Text = info(6)
+        Me.panThubnail.Tag = If(vm Is Nothing, Nothing, vm.GetThumbnailImage(Me.panThubnail.ClientSize.Width, Me.panThubnail.ClientSize.Height))
+        Me.panThubnail.Invalidate()
+
+        Dim history() As UShort = If(vm Is Nothing OrElse vm.ProcessorLoadHistory Is Nothing, New UShort() {}, vm.ProcessorLoadHistory)
+        Dim load() As String = LoadStatistics(history)
+        Me.lblCPUMinValue.Text = load(0)
+        Me.lblCPUAvgValue.Text = load(1)
+        Me.lblCPUMaxValue.Text = load(2)
+        Me.panProcessorLoad.Tag = history
+        Me.panProcessorLoad.Invalidate()
+
+        Me.grdVHDs.Rows.Clear()
+        Me.grdPhysicalDisks.Rows.Clear()
+        Me.grdDVD.Rows.Clear()
+        Me.lblFullyQualifiedDomainNameValue.Text = If(vm Is Nothing, String.Empty, vm.FullyQualifiedDomainName)
+        FillAddresses(Me.lsvIPv4, If(vm Is Nothing, Nothing, vm.IPv4Addresses))
+        FillAddresses(Me.lsvIPv6, If(vm Is Nothing, Nothing, vm.IPv6Addresses))
+        If vm Is Nothing Then
+            Me.EnableDVDActions()
+            Return
+        End If
+        For Each vhd As VirtualMachine.VirtualHardDisk In vm.VirtualHardDisks
+            Me.grdVHDs.Rows.Add(vhd.Name, vhd.Type, vhd.ParentPath, FormatBytesSize(vhd.MaxInternalSize), vhd.Path, FormatBytesSize(vhd.FileSize), FormatBytesSize(vhd.DriveFreeSpace))
+        Next
+        For Each disk As VirtualMachine.PhysicalDisk In vm.PhysicalDisks
+            Me.grdPhysicalDisks.Rows.Add(disk.Name, disk.ID, FormatBytesSize(disk.Size), disk.Partitions, disk.InterfaceType, disk.MediaType, disk.Model, disk.FirmwareRevision)
+        Next
+        For Each drive As VirtualMachine.DVDDrive In vm.DVDDrives
+            Dim connection As String = If(drive.Connection = String.Empty, "None", If(drive.Connection.EndsWith(".iso", StringComparison.OrdinalIgnoreCase), "ISO file ", "Host drive ") & drive.Connection)
+            Me.grdDVD.Rows(Me.grdDVD.Rows.Add(drive.Name, connection)).Tag = drive.DeviceID
+        Next
+        Me.EnableDVDActions()
+    End Sub
+
+    ''' <summary>
+    ''' The minimum, average and maximum of a processor-load history, in percent; empty for no history.
+    ''' </summary>
+    Friend Shared Function LoadStatistics(ByVal history() As UShort) As String()
+        If history.Length = 0 Then Return New String(2) {}
+        Return New String() {history.Min() & "%", Math.Round(history.Average(Function(load) CDbl(load))) & "%", history.Max() & "%"}
+    End Function
+
+    Private Sub panProcessorLoad_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles panProcessorLoad.Paint
+        Dim history() As UShort = TryCast(Me.panProcessorLoad.Tag, UShort())
+        If history Is Nothing OrElse history.Length < 2 Then Return
+        Dim area As Size = Me.panProcessorLoad.ClientSize
+        e.Graphics.DrawLines(Pens.Lime, history.Select(Function(load, i) New PointF(i * (area.Width - 1) / (history.Length - 1), (area.Height - 1) * (1 - load / 100))).ToArray())
+    End Sub
+
+    Private Sub panThubnail_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles panThubnail.Paint
+        Dim thumbnail As Image = TryCast(Me.panThubnail.Tag, Image)
+        If thumbnail IsNot Nothing Then e.Graphics.DrawImage(thumbnail, 0, 0)
+    End Sub
+
+    Private Shared Sub FillAddresses(ByVal list As ListView, ByVal addresses() As String)
+        list.Items.Clear()
+        For Each address As String In If(addresses, New String() {})
+            list.Items.Add(address).SubItems.Add(If(RDPAnswers(address), "Yes", "No"))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Whether an RDP server answers on the address: a short TCP connect to port 3389.
+    ''' </summary>
+    Friend Shared Function RDPAnswers(ByVal address As String) As Boolean
+        Try
+            Using client As New Net.Sockets.TcpClient(Net.IPAddress.Parse(address).AddressFamily)
+                Return client.ConnectAsync(Net.IPAddress.Parse(address), 3389).Wait(500) AndAlso client.Connected
+            End Using
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+#End Region
+
+#Region "RDP and DVD"
+
+    Private Function HostOf(ByVal vm As VirtualMachine) As HyperVServer
+        Return If(vm Is Nothing, Nothing, Me.HVs.Find(Function(h) String.Equals(h.Hostname, vm.Server.HostName, StringComparison.OrdinalIgnoreCase)))
+    End Function
+
+    ''' <summary>
+    ''' Starts the RDP client with its arguments and the selected machine's address.
+    ''' </summary>
+    Private Sub btnRDPConnection_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRDPConnection.Click, mniActionsRDPConnection.Click, cmiListViewRDPConnection.Click
+        Dim vm As VirtualMachine = Me.SelectedVM()
+        Dim address As String = RDPAddress(SettingsOf(vm).RDPConnectionHostname, vm.IPv4Addresses, vm.IPv6Addresses)
+        If address Is Nothing Then
+            ShowError(String.Format("No address of {0} answers to RDP.", vm.Name), False)
+            Return
+        End If
+        Try
+            Process.Start(HVGuestConsoleConfiguration.RDPClientExecutablePath, HVGuestConsoleConfiguration.RDPClientExecutableArguments & " /v:" & address)
+        Catch ex As Exception
+            ShowErrorException(ex, False)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The machine's RDP connection host name where set, else its first IPv4 address on which RDP
+    ''' answers, else its first such IPv6 address; Nothing where there is none.
+    ''' </summary>
+    Friend Shared Function RDPAddress(ByVal hostname As String, ByVal ipv4() As String, ByVal ipv6() As String) As String
+        If Not String.IsNullOrEmpty(hostname) Then Return hostname
+        Return If(ipv4, New String() {}).Concat(If(ipv6, New String() {})).FirstOrDefault(AddressOf RDPAnswers)
+    End Function
+
+    Private Sub EnableDVDActions()
+        Dim settings As VirtualMachineSettings = SettingsOf(Me.SelectedVM())
+        Dim drive As Boolean = settings IsNot Nothing AndAlso Me.grdDVD.SelectedRows.Count = 1
+        Me.btnEjectDVD.Enabled = drive AndAlso settings.EjectDVDEnabled
+        Me.btnConnectDVDToHostPhysicalDrive.Enabled = drive AndAlso settings.ConnectDVDToPhysicalDriveEnabled
+        Me.btnConnectDVDToISOFile.Enabled = drive AndAlso settings.ConnectDVDToISOFileEnabled
+    End Sub
+
+    Private Sub grdDVD_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdDVD.SelectionChanged
+        Me.EnableDVDActions()
+    End Sub
+
+    ''' <summary>
+    ''' Changes the selected DVD drive of the selected machine, then shows the drives again.
+    ''' </summary>
+    Private Sub ChangeDVD(ByVal change As Action(Of VirtualMachine, String))
+        Try
+            change(Me.SelectedVM(), CStr(Me.grdDVD.SelectedRows(0).Tag))
+        Catch ex As Exception
+            Me.ShowActionError(ex)
+        End Try
+        Me.UpdateDetails(Me.SelectedVM())
+    End Sub
+
+    Private Sub btnEjectDVD_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEjectDVD.Click
+        Me.ChangeDVD(Sub(vm, drive) vm.EjectDVD(drive))
+    End Sub
+
+    Private Sub btnConnectDVDToHostPhysicalDrive_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnConnectDVDToHostPhysicalDrive.Click
+        Using form As New HostPhysicalDriveForm()
+            form.Initialize(Me.HostOf(Me.SelectedVM()))
+            If form.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then Me.ChangeDVD(Sub(vm, drive) vm.ConnectDVD(drive, form.lsvDrives.SelectedItems(0).Text))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Connects the DVD drive to the typed ISO path, or to the ISO file chosen among the host's.
+    ''' </summary>
+    Private Sub btnConnectDVDToISOFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnConnectDVDToISOFile.Click
+        Using form As New ISOFileForm()
+            form.Initialize(Me.HostOf(Me.SelectedVM()))
+            If form.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Return
+            Dim path As String = form.txtPathISOFile.Text
+            If form.rbtHostISOFiles.Checked Then path = form.lsvHostISOFiles.SelectedItems(0).SubItems(form.colPath.Index).Text & form.lsvHostISOFiles.SelectedItems(0).Text
+            Me.ChangeDVD(Sub(vm, drive) vm.ConnectDVD(drive, path))
+        End Using
+    End Sub
+
+#End Region
+
 #Region "Selection and actions"
 
     Private Sub lsvMain_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lsvMain.SelectedIndexChanged
@@ -220,7 +393,7 @@ Partial Public Class MainForm
     ''' </summary>
     Private Sub UpdateSelection()
         Dim vm As VirtualMachine = Me.SelectedVM()
-        Dim hv As HyperVServer = If(vm Is Nothing, Nothing, Me.HVs.Find(Function(h) String.Equals(h.Hostname, vm.Server.HostName, StringComparison.OrdinalIgnoreCase)))
+        Dim hv As HyperVServer = Me.HostOf(vm)
         Dim host() As String = If(hv Is Nothing, New String(5) {}, New String() {hv.CPUs.ToString(), FormatBytesSize(hv.Memory), hv.DNSName, hv.OperatingSystem, hv.InstallDate.ToString(), hv.LastBootUpTime.ToString()})
         Me.lblHVCPUsValue.Text = host(0)
         Me.lblHVMemoryValue.Text = host(1)
@@ -239,6 +412,8 @@ Partial Public Class MainForm
         EnableAction(allowed AndAlso settings.SuspendEnabled AndAlso (running OrElse paused), Me.btnSuspend, Me.mniActionsSuspend, Me.cmiListViewSuspend)
         EnableAction(allowed AndAlso settings.ShutdownEnabled AndAlso running, Me.btnShutdown, Me.mniActionsShutdown, Me.cmiListViewShutdown)
         EnableAction(allowed AndAlso settings.StopEnabled AndAlso (running OrElse paused), Me.btnStop, Me.mniActionsStop, Me.cmiListViewStop)
+        EnableAction(allowed AndAlso settings.RDPConnectionEnabled AndAlso running, Me.btnRDPConnection, Me.mniActionsRDPConnection, Me.cmiListViewRDPConnection)
+        Me.UpdateDetails(vm)
     End Sub
 
     Private Shared Sub EnableAction(ByVal enabled As Boolean, ByVal ParamArray items() As ToolStripItem)
@@ -254,12 +429,19 @@ Partial Public Class MainForm
         Try
             action(Me.SelectedVM())
         Catch ex As Exception
-            Me.lastException = ex
-            Me.lblError.ToolTipText = ex.Message
-            Me.lblError.Visible = True
+            Me.ShowActionError(ex)
             Return
         End Try
         Me.RefreshData()
+    End Sub
+
+    ''' <summary>
+    ''' An action's failure shows in the error label, as a refresh's does.
+    ''' </summary>
+    Private Sub ShowActionError(ByVal ex As Exception)
+        Me.lastException = ex
+        Me.lblError.ToolTipText = ex.Message
+        Me.lblError.Visible = True
     End Sub
 
     Private Sub btnStart_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnStart.Click, mniActionsStart.Click, cmiListViewStart.Click

@@ -28,6 +28,13 @@ namespace System.Management
                     component.SetAttributeValue("Reason", i["Reason"]);
                     Find(ns, "Msvm_ComputerSystem", "Name", (string)component.Attribute("SystemName")).SetAttributeValue("EnabledState", 3);
                 } },
+            // The stand-in is no renderer: the thumbnail is a blank image of the requested size, 2 bytes (RGB565) a pixel.
+            { "Msvm_VirtualSystemManagementService.GetVirtualSystemThumbnailImage", (ns, service, i, o) =>
+                o["ImageData"] = new byte[2 * System.Convert.ToInt32(i["WidthPixels"]) * System.Convert.ToInt32(i["HeightPixels"])] },
+            // The machine's DVD drive is connected to the given host drive or ISO file, or to nothing.
+            { "Msvm_VirtualSystemManagementService.ModifyVirtualSystemResources", (ns, service, i, o) =>
+                ns.Elements().First(e => Is(e, "Msvm_DVDDrive") && (string)e.Attribute("SystemName") == (string)i["ComputerSystem"] && (string)e.Attribute("DeviceID") == (string)i["DeviceID"])
+                    .SetAttributeValue("Connection", i["Connection"]) },
         };
 
         private readonly string filePath;

@@ -51,6 +51,31 @@ namespace HVVMSwitch.Tests
         }
 
         [Fact]
+        public void DetailsComeFromTheHost()
+        {
+            VirtualMachine vm = Machine("WebServer");
+
+            Assert.Equal(new[] { "WebServer.vhd|Differencing|c:\\vhd\\base2008r2.vhd|42949672960|8589934592|107374182400", "WebData.vhd|Fixed||10737418240|10737418240|107374182400" },
+                vm.VirtualHardDisks.Select(d => string.Join("|", d.Name, d.Type, d.ParentPath, d.MaxInternalSize, d.FileSize, d.DriveFreeSpace)));
+            Assert.Equal("Hard Drive|1|500105249280|1|SCSI|ST3500418AS|CC38", vm.PhysicalDisks.Select(d => string.Join("|", d.Name, d.ID, d.Size, d.Partitions, d.InterfaceType, d.Model, d.FirmwareRevision)).Single());
+            Assert.Equal(new[] { (ushort)8, (ushort)10, (ushort)35, (ushort)60, (ushort)42, (ushort)12 }, vm.ProcessorLoadHistory);
+            Assert.Equal(new System.Drawing.Size(40, 30), vm.GetThumbnailImage(40, 30).Size);
+        }
+
+        [Fact]
+        public void EjectAndConnectChangeTheDVDConnection()
+        {
+            VirtualMachine vm = Machine("WebServer");
+            string drive = vm.DVDDrives.Single().DeviceID;
+            Assert.Equal("c:\\iso\\tools.iso", vm.DVDDrives.Single().Connection);
+
+            vm.EjectDVD(drive);
+            Assert.Equal("", (string)Instance("Msvm_DVDDrive", "DeviceID", drive).Attribute("Connection"));
+            vm.ConnectDVD(drive, "D:");
+            Assert.Equal("D:", Machine("WebServer").DVDDrives.Single().Connection);
+        }
+
+        [Fact]
         public void AnUnknownHostCannotBeReached()
         {
             Assert.Throws<COMException>(() => new HVServer("hv99", "", "").VirtualMachines);
