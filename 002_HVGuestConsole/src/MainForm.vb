@@ -413,7 +413,11 @@ Partial Public Class MainForm
         EnableAction(allowed AndAlso settings.ShutdownEnabled AndAlso running, Me.btnShutdown, Me.mniActionsShutdown, Me.cmiListViewShutdown)
         EnableAction(allowed AndAlso settings.StopEnabled AndAlso (running OrElse paused), Me.btnStop, Me.mniActionsStop, Me.cmiListViewStop)
         EnableAction(allowed AndAlso settings.RDPConnectionEnabled AndAlso running, Me.btnRDPConnection, Me.mniActionsRDPConnection, Me.cmiListViewRDPConnection)
-        Me.UpdateDetails(vm)
+        Try
+            Me.UpdateDetails(vm)
+        Catch ex As Exception
+            Me.ShowActionError(ex)
+        End Try
     End Sub
 
     Private Shared Sub EnableAction(ByVal enabled As Boolean, ByVal ParamArray items() As ToolStripItem)
@@ -436,7 +440,7 @@ Partial Public Class MainForm
     End Sub
 
     ''' <summary>
-    ''' An action's failure shows in the error label, as a refresh's does.
+    ''' An action's (or a detail reading's) failure shows in the error label, as a refresh's does.
     ''' </summary>
     Private Sub ShowActionError(ByVal ex As Exception)
         Me.lastException = ex
