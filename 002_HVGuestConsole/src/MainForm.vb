@@ -42,6 +42,12 @@ Partial Public Class MainForm
         Me.Text = String.Format(Me.Text, Application.ProductName, My.Application.Info.Version)
         HVGuestConsoleConfiguration.Load()
         Me.ApplyUpdateInterval()
+    End Sub
+
+    ''' <summary>
+    ''' The first refresh starts once the window is shown: its updates must not reach the controls while they are still being laid out.
+    ''' </summary>
+    Private Sub MainForm_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         Me.RefreshData()
     End Sub
 
