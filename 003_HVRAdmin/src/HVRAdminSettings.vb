@@ -112,7 +112,7 @@ Public Class HVRAdminSettings
     ''' List of Hyper-V Servers.
     ''' </summary>
     <Category(HVServersCategory)> _
-    <DisplayName(HVServersCategory)> _
+    <DisplayName("Hyper-V servers list")> _
     <Description(HVServersCategory)> _
     Public Property HVServers As List(Of HVRAdminServerSettings)
         Get

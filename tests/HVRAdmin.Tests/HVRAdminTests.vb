@@ -69,4 +69,16 @@ Public Class HVRAdminTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TheSettingsGridListsTheServerList()
+        Using grid As New PropertyGrid With {.SelectedObject = HVRAdminConfiguration}
+            Dim root As GridItem = grid.SelectedGridItem
+            While root.Parent IsNot Nothing
+                root = root.Parent
+            End While
+            Dim labels = root.GridItems.Cast(Of GridItem)().SelectMany(Function(c) c.GridItems.Cast(Of GridItem)()).Select(Function(i) i.Label)
+            Assert.Contains("Hyper-V servers list", labels)
+        End Using
+    End Sub
+
 End Class
