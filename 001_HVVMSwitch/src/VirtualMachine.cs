@@ -60,9 +60,7 @@ namespace HVVMSwitch
 
         public bool TurnOn()
         {
-            ChangeState(Statuses.Enabled);
-
-            return false;
+            return ChangeState(Statuses.Enabled);
         }
 
         public void TurnOff()
@@ -87,7 +85,7 @@ namespace HVVMSwitch
             return value.Replace("\\", "\\\\").Replace("'", "\\'");
         }
 
-        private void ChangeState(Statuses state)
+        private bool ChangeState(Statuses state)
         {
             ConnectionOptions connection = new ConnectionOptions();
             connection.Username = Server.User;
@@ -96,7 +94,7 @@ namespace HVVMSwitch
             ManagementScope scope = new ManagementScope("\\\\" + Server.HostName + "\\root\\virtualization", connection);
             scope.Connect();
 
-            ObjectQuery query = new ObjectQuery("SELECT * FROM Msvm_ComputerSystem WHERE ElementName = '" + EscapeWql(nameValue) + "'");
+            ObjectQuery query = new ObjectQuery("SELECT * FROM Msvm_ComputerSystem WHERE Name = '" + EscapeWql(systemNameValue) + "'");
             using (ManagementObjectSearcher searcher = new ManagementObjectSearcher(scope, query))
             {
                 using (ManagementObjectCollection virtualMachines = searcher.Get())
@@ -105,7 +103,9 @@ namespace HVVMSwitch
                 {
                     inParameters["RequestedState"] = (ushort)state;
 
-                    virtualMachine.InvokeMethod("RequestStateChange", inParameters, null);
+                    // 0: the state has changed; 4096: the change has started as a job.
+                    uint returnValue = Convert.ToUInt32(virtualMachine.InvokeMethod("RequestStateChange", inParameters, null)["ReturnValue"]);
+                    return returnValue == 0 || returnValue == 4096;
                 }
             }
         }

@@ -24,11 +24,22 @@ namespace HVVMSwitch.Tests
         [Fact]
         public void TurnOnAndTurnOffChangeTheState()
         {
-            Machine("TestClient").TurnOn();
+            Assert.True(Machine("TestClient").TurnOn());
             Assert.Equal(VirtualMachine.Statuses.Enabled, Machine("TestClient").Status);
 
             Machine("WebServer").TurnOff();
             Assert.Equal(VirtualMachine.Statuses.Disabled, Machine("WebServer").Status);
+        }
+
+        [Fact]
+        public void AStateChangeReachesOnlyTheMachineItIsMadeOn()
+        {
+            string file = System.IO.Path.Combine(Folder, "localhost.xml");
+            System.IO.File.WriteAllText(file, System.IO.File.ReadAllText(file).Replace("ElementName=\"TestClient\"", "ElementName=\"WebServer\""));
+
+            new HVServer("localhost", "", "").VirtualMachines[1].TurnOn();
+
+            Assert.Equal("2", (string)Instance("Msvm_ComputerSystem", "Name", "B3D1F0A2-7C4E-4E19-8A6B-2F9C3D4E5A61").Attribute("EnabledState"));
         }
 
         [Fact]
