@@ -10,7 +10,7 @@ Public Class HVServerSettings
     ''' The placeholder hostname keeps Hostname non-empty from the start, matching the setter's
     ''' rule.
     ''' </summary>
-    Private Sub New()
+    Public Sub New()
 
         hostnameValue = "HVServerHostname"
 
@@ -77,8 +77,8 @@ Public Class HVServerSettings
 #Region "Password"
     Private passwordValue As String = String.Empty
     ''' <summary>
-    ''' PasswordPropertyText only masks the text in the property grid. The stored value is the
-    ''' plain string.
+    ''' PasswordPropertyText only masks the text in the property grid. The file holds it only as
+    ''' ProtectedPassword; a clear password in an older file is still read.
     ''' </summary>
     <PasswordPropertyText(True)> _
     <DefaultValue("")> _
@@ -88,6 +88,23 @@ Public Class HVServerSettings
         End Get
         Set(ByVal value As String)
             passwordValue = value
+        End Set
+    End Property
+    Public Function ShouldSerializePassword() As Boolean
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' The password as the settings file holds it, encrypted for the current user, who alone can
+    ''' read it back.
+    ''' </summary>
+    <Browsable(False)> _
+    Public Property ProtectedPassword() As String
+        Get
+            Return Convert.ToBase64String(ProtectedData.Protect(Text.Encoding.UTF8.GetBytes(passwordValue), Nothing, DataProtectionScope.CurrentUser))
+        End Get
+        Set(ByVal value As String)
+            passwordValue = Text.Encoding.UTF8.GetString(ProtectedData.Unprotect(Convert.FromBase64String(value), Nothing, DataProtectionScope.CurrentUser))
         End Set
     End Property
 #End Region
@@ -118,8 +135,8 @@ Public Class HVServerSettings
 End Class
 
 ''' <summary>
-''' The machine list of one server. Add and insertion through IList both set each item's
-''' back-reference to the owning server.
+''' The machine list of one server. Add, and insertion or replacement through IList, set each
+''' item's back-reference to the owning server.
 ''' </summary>
 Public Class VirtualMachineSettingsCollection
     Inherits CollectionBase
@@ -165,6 +182,11 @@ Public Class VirtualMachineSettingsCollection
         MyBase.OnInsert(index, value)
     End Sub
 
+    Protected Overrides Sub OnSet(ByVal index As Integer, ByVal oldValue As Object, ByVal newValue As Object)
+        DirectCast(newValue, VirtualMachineSettings).HyperVServerSettings = hyperVServerSettingsValue
+        MyBase.OnSet(index, oldValue, newValue)
+    End Sub
+
     ''' <summary>
     ''' An item that is not in the list is ignored without error. Removal goes through
     ''' InnerList, so OnRemove hooks do not run.
@@ -194,7 +216,7 @@ Public Class VirtualMachineSettings
     ''' <summary>
     ''' XmlIgnore breaks the server to collection to machine to server cycle, which
     ''' XmlSerializer cannot write. After loading, the reference exists only for items that went
-    ''' through Add or OnInsert.
+    ''' through Add, OnInsert or OnSet.
     ''' </summary>
     <XmlIgnore()> _
     <Browsable(False)> _
@@ -211,7 +233,7 @@ Public Class VirtualMachineSettings
     ''' <summary>
     ''' The placeholder name keeps Name non-empty from the start.
     ''' </summary>
-    Private Sub New()
+    Public Sub New()
         nameValue = "VMName"
     End Sub
 

@@ -21,7 +21,7 @@ Public Class VirtualMachineSettings
     ''' Placeholder name, needed because the field starts empty and the setter rejects empty
     ''' values.
     ''' </summary>
-    Private Sub New()
+    Public Sub New()
         MyBase.New()
         nameValue = "VMName"
     End Sub

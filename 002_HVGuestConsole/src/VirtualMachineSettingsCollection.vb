@@ -13,8 +13,8 @@ Public Class VirtualMachineSettingsCollection
 #Region " Object Lifetime "
 
     ''' <summary>
-    ''' The owning server is required here and is handed to every machine that is added or
-    ''' inserted.
+    ''' The owning server is required here and is handed to every machine that is added,
+    ''' inserted or set.
     ''' </summary>
     Public Sub New(ByVal hvServerSettings As HVServerSettings)
         MyBase.New()
@@ -65,6 +65,11 @@ Public Class VirtualMachineSettingsCollection
     Protected Overrides Sub OnInsert(ByVal index As Integer, ByVal value As Object)
         CType(value, VirtualMachineSettings).HyperVServerSettings = hyperVServerSettingsValue
         MyBase.OnInsert(index, value)
+    End Sub
+
+    Protected Overrides Sub OnSet(ByVal index As Integer, ByVal oldValue As Object, ByVal newValue As Object)
+        CType(newValue, VirtualMachineSettings).HyperVServerSettings = hyperVServerSettingsValue
+        MyBase.OnSet(index, oldValue, newValue)
     End Sub
 
     ''' <summary>

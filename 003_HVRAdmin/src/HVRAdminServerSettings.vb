@@ -12,7 +12,7 @@ Public Class HVRAdminServerSettings
     ''' The placeholder satisfies the rule that a host name is never empty, even before one is
     ''' set.
     ''' </summary>
-    Private Sub New()
+    Public Sub New()
         Me.hostnameValue = "HVServerName"
     End Sub
 

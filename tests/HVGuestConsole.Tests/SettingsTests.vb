@@ -6,8 +6,10 @@ Public Class SettingsTests
         Dim settings As HVGuestConsoleSettings = HVGuestConsoleSettings.Default
         settings.UpdateInterval = 2000
         Machine("TestClient").StartEnabled = False
+        settings.HVServers(0).Password = "host secret"
         settings.Save()
         Assert.DoesNotContain("<Username", File.ReadAllText(SettingsPath))
+        Assert.DoesNotContain("host secret", File.ReadAllText(SettingsPath))
 
         settings.UpdateInterval = 0
         Machine("TestClient").StartEnabled = True
@@ -15,6 +17,7 @@ Public Class SettingsTests
         Assert.Same(settings, HVGuestConsoleSettings.Default)
         Assert.Equal(2000UI, settings.UpdateInterval)
         Assert.False(Machine("TestClient").StartEnabled)
+        Assert.Equal("host secret", settings.HVServers(0).Password)
         Assert.Same(HVGuestConsoleConfiguration.HVServers(0), Machine("TestClient").HyperVServerSettings)
     End Sub
 
