@@ -1,3 +1,4 @@
+using System.IO;
 using System.Linq;
 using System.Runtime.InteropServices;
 using Xunit;
@@ -34,8 +35,8 @@ namespace HVVMSwitch.Tests
         [Fact]
         public void AStateChangeReachesOnlyTheMachineItIsMadeOn()
         {
-            string file = System.IO.Path.Combine(Folder, "localhost.xml");
-            System.IO.File.WriteAllText(file, System.IO.File.ReadAllText(file).Replace("ElementName=\"TestClient\"", "ElementName=\"WebServer\""));
+            string file = Path.Combine(Folder, "localhost.xml");
+            File.WriteAllText(file, File.ReadAllText(file).Replace("ElementName=\"TestClient\"", "ElementName=\"WebServer\""));
 
             new HVServer("localhost", "", "").VirtualMachines[1].TurnOn();
 
