@@ -68,5 +68,8 @@ Partial Class MainForm
     Friend WithEvents colIPv4 As System.Windows.Forms.ColumnHeader
     Friend WithEvents colIPv4RDPEnabled As System.Windows.Forms.ColumnHeader
     Friend WithEvents lblCPUMinValue As System.Windows.Forms.Label
+    Friend WithEvents grpDetails As System.Windows.Forms.GroupBox
+    Friend WithEvents tbpResources As System.Windows.Forms.TabPage
+    Friend WithEvents tbpIPAddresses As System.Windows.Forms.TabPage
 #End Region
 End Class
