@@ -108,7 +108,7 @@ Partial Class MainForm
         Me.tmrMain = New System.Windows.Forms.Timer(Me.components)
         Me.bkwRefreshUI = New System.ComponentModel.BackgroundWorker
         Me.dstHvData = New HVGuestConsole.HVData
-        Me.panThubnail = New HVGuestConsole.UserPaintPanel
+        Me.panThumbnail = New HVGuestConsole.UserPaintPanel
         Me.panProcessorLoad = New HVGuestConsole.UserPaintPanel
         Me.mnsMain.SuspendLayout()
         Me.tlsMain.SuspendLayout()
@@ -490,7 +490,7 @@ Partial Class MainForm
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.grpDetails.Controls.Add(Me.tabDetails)
         Me.grpDetails.Controls.Add(Me.lblCPUMinValue)
-        Me.grpDetails.Controls.Add(Me.panThubnail)
+        Me.grpDetails.Controls.Add(Me.panThumbnail)
         Me.grpDetails.Controls.Add(Me.lblCPUMin)
         Me.grpDetails.Controls.Add(Me.panProcessorLoad)
         Me.grpDetails.Controls.Add(Me.lblCPUAvgValue)
@@ -1012,14 +1012,14 @@ Partial Class MainForm
         Me.dstHvData.DataSetName = "HVData"
         Me.dstHvData.SchemaSerializationMode = System.Data.SchemaSerializationMode.IncludeSchema
         '
-        'panThubnail
+        'panThumbnail
         '
-        Me.panThubnail.BackColor = System.Drawing.Color.Black
-        Me.panThubnail.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.panThubnail.Location = New System.Drawing.Point(6, 19)
-        Me.panThubnail.Name = "panThubnail"
-        Me.panThubnail.Size = New System.Drawing.Size(160, 120)
-        Me.panThubnail.TabIndex = 24
+        Me.panThumbnail.BackColor = System.Drawing.Color.Black
+        Me.panThumbnail.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.panThumbnail.Location = New System.Drawing.Point(6, 19)
+        Me.panThumbnail.Name = "panThumbnail"
+        Me.panThumbnail.Size = New System.Drawing.Size(160, 120)
+        Me.panThumbnail.TabIndex = 24
         '
         'panProcessorLoad
         '

@@ -13,7 +13,7 @@ Partial Public Class MainForm
     ''' <summary>
     ''' Delegate shapes for updates taking one status text or none.
     ''' </summary>
-    Private Delegate Sub UpdateStatuLabelDelegateType(ByVal description As String)
+    Private Delegate Sub UpdateStatusLabelDelegateType(ByVal description As String)
     Private Delegate Sub UpdateUIDelegateType()
 #End Region
 

@@ -151,7 +151,7 @@ Partial Class MainForm
         Me.colMemory = New System.Windows.Forms.ColumnHeader()
         Me.colMemoryAvailable = New System.Windows.Forms.ColumnHeader()
         Me.colDynamicMemory = New System.Windows.Forms.ColumnHeader()
-        Me.panThubnail = New HVGuestConsole.UserPaintPanel()
+        Me.panThumbnail = New HVGuestConsole.UserPaintPanel()
         Me.panProcessorLoad = New HVGuestConsole.UserPaintPanel()
         Me.colDVDType = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.colDVDConnection = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -506,7 +506,7 @@ Partial Class MainForm
         Me.tbpSystemInformation.Controls.Add(Me.lblNUMANodesAssigned)
         Me.tbpSystemInformation.Controls.Add(Me.lblOSValue)
         Me.tbpSystemInformation.Controls.Add(Me.lblOS)
-        Me.tbpSystemInformation.Controls.Add(Me.panThubnail)
+        Me.tbpSystemInformation.Controls.Add(Me.panThumbnail)
         Me.tbpSystemInformation.Controls.Add(Me.lblIntegrationServicesVersionValue)
         Me.tbpSystemInformation.Controls.Add(Me.lblSystemName)
         Me.tbpSystemInformation.Controls.Add(Me.lblIntegrationServicesVersion)
@@ -1413,14 +1413,14 @@ Partial Class MainForm
         Me.colDynamicMemory.Text = "Dynamic Mem"
         Me.colDynamicMemory.Width = 85
         '
-        'panThubnail
+        'panThumbnail
         '
-        Me.panThubnail.BackColor = System.Drawing.Color.Black
-        Me.panThubnail.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.panThubnail.Location = New System.Drawing.Point(6, 7)
-        Me.panThubnail.Name = "panThubnail"
-        Me.panThubnail.Size = New System.Drawing.Size(160, 120)
-        Me.panThubnail.TabIndex = 24
+        Me.panThumbnail.BackColor = System.Drawing.Color.Black
+        Me.panThumbnail.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.panThumbnail.Location = New System.Drawing.Point(6, 7)
+        Me.panThumbnail.Name = "panThumbnail"
+        Me.panThumbnail.Size = New System.Drawing.Size(160, 120)
+        Me.panThumbnail.TabIndex = 24
         '
         'panProcessorLoad
         '

@@ -22,7 +22,7 @@ Partial Public Class MainForm
     ''' delegate object.
     ''' </summary>
     Private updateUIDelegate As New UpdateUIDelegateType(AddressOf UpdateUI) ' delegate to draw UI
-    Private updateStatuLabelDelegate As New UpdateStatuLabelDelegateType(AddressOf UpdateStatuLabel) ' delegate to update UI
+    Private updateStatusLabelDelegate As New UpdateStatusLabelDelegateType(AddressOf UpdateStatusLabel) ' delegate to update UI
 
     Private lastException As Exception = Nothing
 
@@ -107,7 +107,7 @@ Partial Public Class MainForm
     Private Sub RefreshData()
         If Me.isInRefreshingData Then Return
         Me.isInRefreshingData = True
-        Me.UpdateStatuLabel("Refreshing...")
+        Me.UpdateStatusLabel("Refreshing...")
         Me.bkwRefreshUI.RunWorkerAsync(HVGuestConsoleConfiguration.HVServers.Where(Function(server) server.Enabled).ToList())
     End Sub
 
@@ -121,7 +121,7 @@ Partial Public Class MainForm
         Dim exception As Exception = Nothing
         For Each server As HVServerSettings In DirectCast(e.Argument, List(Of HVServerSettings))
             If Me.bkwRefreshUI.CancellationPending Then Exit For
-            Me.Invoke(Me.updateStatuLabelDelegate, "Reading " & server.Hostname & "...")
+            Me.Invoke(Me.updateStatusLabelDelegate, "Reading " & server.Hostname & "...")
             Try
                 Dim hv As New HyperVServer(server.Hostname, server.Username, server.Password)
                 hv.Refresh()
@@ -152,7 +152,7 @@ Partial Public Class MainForm
         If Not Me.IsDisposed Then Me.Invoke(Me.updateUIDelegate)
     End Sub
 
-    Private Sub UpdateStatuLabel(ByVal description As String)
+    Private Sub UpdateStatusLabel(ByVal description As String)
         Me.lblStatus.Text = description
     End Sub
 
@@ -175,7 +175,7 @@ Partial Public Class MainForm
         Me.lsvMain.EndUpdate()
         Me.lblError.Visible = Me.lastException IsNot Nothing
         Me.lblError.ToolTipText = If(Me.lastException Is Nothing, String.Empty, Me.lastException.Message)
-        Me.UpdateStatuLabel("Last refresh: " & Now.ToString())
+        Me.UpdateStatusLabel("Last refresh: " & Now.ToString())
         Me.UpdateSelection()
     End Sub
 
@@ -220,8 +220,8 @@ Partial Public Class MainForm
         Me.lblSystemNameValue.Text = info(4)
         Me.lblNUMANodesAssignedValue.Text = info(5)
         Me.lblProcessIDValue.Text = info(6)
-        Me.panThubnail.Tag = If(vm Is Nothing, Nothing, vm.GetThumbnailImage(Me.panThubnail.ClientSize.Width, Me.panThubnail.ClientSize.Height))
-        Me.panThubnail.Invalidate()
+        Me.panThumbnail.Tag = If(vm Is Nothing, Nothing, vm.GetThumbnailImage(Me.panThumbnail.ClientSize.Width, Me.panThumbnail.ClientSize.Height))
+        Me.panThumbnail.Invalidate()
 
         Dim history() As UShort = If(vm Is Nothing OrElse vm.ProcessorLoadHistory Is Nothing, New UShort() {}, vm.ProcessorLoadHistory)
         Dim load() As String = LoadStatistics(history)
@@ -269,8 +269,8 @@ Partial Public Class MainForm
         e.Graphics.DrawLines(Pens.Lime, history.Select(Function(load, i) New PointF(i * (area.Width - 1) / (history.Length - 1), (area.Height - 1) * (1 - load / 100))).ToArray())
     End Sub
 
-    Private Sub panThubnail_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles panThubnail.Paint
-        Dim thumbnail As Image = TryCast(Me.panThubnail.Tag, Image)
+    Private Sub panThumbnail_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles panThumbnail.Paint
+        Dim thumbnail As Image = TryCast(Me.panThumbnail.Tag, Image)
         If thumbnail IsNot Nothing Then e.Graphics.DrawImage(thumbnail, 0, 0)
     End Sub
 
@@ -495,11 +495,7 @@ Partial Public Class MainForm
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    ''' <summary>
-    ''' Declared as UserPaintPanel. Code that refers to this field uses the name exactly as spelled
-    ''' here.
-    ''' </summary>
-    Friend WithEvents panThubnail As HVGuestConsole.UserPaintPanel
+    Friend WithEvents panThumbnail As HVGuestConsole.UserPaintPanel
     Friend WithEvents lblCPUMin As System.Windows.Forms.Label
     Friend WithEvents panProcessorLoad As HVGuestConsole.UserPaintPanel
     Friend WithEvents lblCPUAvgValue As System.Windows.Forms.Label

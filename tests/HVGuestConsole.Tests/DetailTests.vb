@@ -20,7 +20,7 @@ Public Class DetailTests
             Using form As MainForm = ShownForm()
                 Assert.Equal("Windows Server 2008 R2 Standard|6.1.7601.17514|02:03:04|6A2C4E7B-1F3D-4B8A-9C21-0D5E7F8A9B10|1|2412", _
                              String.Join("|", form.lblOSValue.Text, form.lblIntegrationServicesVersionValue.Text, form.lblOnTimeValue.Text, form.lblSystemNameValue.Text, form.lblNUMANodesAssignedValue.Text, form.lblProcessIDValue.Text))
-                Assert.Equal(form.panThubnail.ClientSize, DirectCast(form.panThubnail.Tag, Drawing.Image).Size)
+                Assert.Equal(form.panThumbnail.ClientSize, DirectCast(form.panThumbnail.Tag, Drawing.Image).Size)
                 Assert.Equal("8%|28%|60%", String.Join("|", form.lblCPUMinValue.Text, form.lblCPUAvgValue.Text, form.lblCPUMaxValue.Text))
                 Assert.Equal({"WebServer.vhd|Differencing|c:\vhd\base2008r2.vhd|40 GB|c:\vhd\WebServer.vhd|8 GB|100 GB", "WebData.vhd|Fixed||10 GB|c:\vhd\WebData.vhd|10 GB|100 GB"}, Rows(form.grdVHDs))
                 Assert.Equal({"Hard Drive|1|465.76 GB|1|SCSI|Fixed hard disk media|ST3500418AS|CC38"}, Rows(form.grdPhysicalDisks))
@@ -32,7 +32,7 @@ Public Class DetailTests
                 form.lsvMain.SelectedItems.Clear()
                 Assert.Equal(String.Empty, form.lblOSValue.Text & form.lblCPUMaxValue.Text & form.lblFullyQualifiedDomainNameValue.Text)
                 Assert.Empty(Rows(form.grdVHDs).Concat(Rows(form.grdPhysicalDisks)).Concat(Rows(form.grdDVD)).Concat(Addresses(form.lsvIPv4)))
-                Assert.Null(form.panThubnail.Tag)
+                Assert.Null(form.panThumbnail.Tag)
             End Using
         Finally
             rdp.Stop()
