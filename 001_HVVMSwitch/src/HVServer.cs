@@ -14,9 +14,6 @@ namespace HVVMSwitch
 				// Constructor
 				internal HVServer(string hostName, string user, string password)
 				{
-						hostNameValue = "";
-						userValue = "";
-						passwordValue = "";
 						hostNameValue = hostName;
 						userValue = user;
 						passwordValue = password;

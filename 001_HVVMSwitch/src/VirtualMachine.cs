@@ -98,7 +98,7 @@ namespace HVVMSwitch
             using (ManagementObjectSearcher searcher = new ManagementObjectSearcher(scope, query))
             {
                 using (ManagementObjectCollection virtualMachines = searcher.Get())
-                using (ManagementObject virtualMachine = (virtualMachines as System.Collections.IEnumerable).Cast<ManagementObject>().ElementAtOrDefault(0))
+                using (ManagementObject virtualMachine = virtualMachines.Cast<ManagementObject>().ElementAtOrDefault(0))
                 using (ManagementBaseObject inParameters = virtualMachine.GetMethodParameters("RequestStateChange"))
                 {
                     inParameters["RequestedState"] = (ushort)state;
@@ -123,7 +123,7 @@ namespace HVVMSwitch
             using (ManagementObjectSearcher searcher = new ManagementObjectSearcher(scope, query))
             {
                 using (ManagementObjectCollection virtualMachines = searcher.Get())
-                using (ManagementObject virtualMachine = (virtualMachines as System.Collections.IEnumerable).Cast<ManagementObject>().ElementAtOrDefault(0))
+                using (ManagementObject virtualMachine = virtualMachines.Cast<ManagementObject>().ElementAtOrDefault(0))
                 using (ManagementBaseObject inParameters = virtualMachine.GetMethodParameters("InitiateShutdown"))
                 {
                     inParameters["Force"] = force;
