@@ -212,7 +212,6 @@ Public Class HVGuestConsoleSettings
     ''' calling this.
     ''' </summary>
     Public Sub Clear()
-        defaultInstanceValue = Nothing
         defaultInstanceValue = New HVGuestConsoleSettings()
     End Sub
 
